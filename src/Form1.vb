@@ -132,8 +132,9 @@ Public Class Form1
             If strErrors = "" Then
                 Me.LblStatus.Text = "Decompressing file " + tbDZPFile.Text.ToString + " into folder " + tbTargetFolder.Text.ToString
                 ' Paint the status now, because the sleep and the extraction then block the UI
-                ' thread until they finish.
+                ' thread until they finish; DoEvents sends the painting on to the display.
                 Me.Refresh()
+                Application.DoEvents()
                 Sleep(2000)
                 ExtractArchive(tbDZPFile.Text, tbTargetFolder.Text)
                 Me.LblStatus.Text = "File " + tbDZPFile.Text.ToString + " decompressed into folder " + tbTargetFolder.Text.ToString
