@@ -65,7 +65,7 @@ Public Class Form1
                 If Not (System.IO.Directory.Exists(entryDir)) Then
                     System.IO.Directory.CreateDirectory(entryDir)
                 End If
-                fs = New FileStream(entryPath, FileMode.OpenOrCreate, FileAccess.Write)
+                fs = New FileStream(entryPath, FileMode.Create, FileAccess.Write)
                 ' A Visual Basic array bound is the upper index, so this holds 4097 bytes; only
                 ' the first 4096 are ever filled.
                 data = New Byte(4096) {}

@@ -45,6 +45,8 @@ Public Class Form1Tests
         Dim dzp As String = WriteDzp(folder, "a.txt", "first", "sub/b.txt", "second")
         Dim target As String = Path.Combine(folder, "out")
         Directory.CreateDirectory(target)
+        ' An older, longer file of the same name is replaced whole.
+        File.WriteAllText(Path.Combine(target, "a.txt"), "an older and longer file")
         Using form As Form1 = ShowForm()
             form.tbDZPFile.Text = dzp
             form.tbTargetFolder.Text = target
