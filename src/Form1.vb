@@ -52,46 +52,49 @@ Public Class Form1
         Dim zipEntry As ZipEntry = s.GetNextEntry
         Dim data As Byte()
 
-        System.IO.Directory.CreateDirectory(ExtractDir)
+        Try
+            System.IO.Directory.CreateDirectory(ExtractDir)
 
-        While Not zipEntry Is Nothing
-            Dim entryPath As String = ResolveEntryPath(ExtractDir, zipEntry.Name)
-            If entryPath Is Nothing Then
-                'Entry lies outside the extraction folder; it is not written
-            ElseIf (zipEntry.IsDirectory()) Then
-                System.IO.Directory.CreateDirectory(entryPath)
-            Else
-                Dim entryDir As String = System.IO.Path.GetDirectoryName(entryPath)
-                If Not (System.IO.Directory.Exists(entryDir)) Then
-                    System.IO.Directory.CreateDirectory(entryDir)
+            While Not zipEntry Is Nothing
+                Dim entryPath As String = ResolveEntryPath(ExtractDir, zipEntry.Name)
+                If entryPath Is Nothing Then
+                    'Entry lies outside the extraction folder; it is not written
+                ElseIf (zipEntry.IsDirectory()) Then
+                    System.IO.Directory.CreateDirectory(entryPath)
+                Else
+                    Dim entryDir As String = System.IO.Path.GetDirectoryName(entryPath)
+                    If Not (System.IO.Directory.Exists(entryDir)) Then
+                        System.IO.Directory.CreateDirectory(entryDir)
+                    End If
+                    fs = New FileStream(entryPath, FileMode.Create, FileAccess.Write)
+                    ' A Visual Basic array bound is the upper index, so this holds 4097 bytes; only
+                    ' the first 4096 are ever filled.
+                    data = New Byte(4096) {}
+                    'Have to reset password with each new entry
+                    s.Password = "<ARCHIVE_PASSWORD>"
+                    Dim temp As Integer = s.Read(data, 0, 4096)
+                    While temp > 0
+                        fs.Write(data, 0, temp)
+                        temp = s.Read(data, 0, 4096)
+                    End While
+                    fs.Close()
                 End If
-                fs = New FileStream(entryPath, FileMode.Create, FileAccess.Write)
-                ' A Visual Basic array bound is the upper index, so this holds 4097 bytes; only
-                ' the first 4096 are ever filled.
-                data = New Byte(4096) {}
-                'Have to reset password with each new entry
-                s.Password = "<ARCHIVE_PASSWORD>"
-                Dim temp As Integer = s.Read(data, 0, 4096)
-                While temp > 0
-                    fs.Write(data, 0, temp)
-                    temp = s.Read(data, 0, 4096)
-                End While
+                ' Any failure reading the next header ends the loop, so later entries are not
+                ' extracted and no error reaches the caller.
+                Try
+                    zipEntry = s.GetNextEntry
+                Catch e As Exception
+                    zipEntry = Nothing
+                End Try
+            End While
+        Finally
+            If Not s Is Nothing Then
+                s.Close()
+            End If
+            If Not fs Is Nothing Then
                 fs.Close()
             End If
-            ' Any failure reading the next header ends the loop, so later entries are not
-            ' extracted and no error reaches the caller.
-            Try
-                zipEntry = s.GetNextEntry
-            Catch e As Exception
-                zipEntry = Nothing
-            End Try
-        End While
-        If Not s Is Nothing Then
-            s.Close()
-        End If
-        If Not fs Is Nothing Then
-            fs.Close()
-        End If
+        End Try
     End Sub
 
     ''' <summary>
