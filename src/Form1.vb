@@ -79,12 +79,11 @@ Public Class Form1
                     End While
                     fs.Close()
                 End If
-                ' Any failure reading the next header ends the loop, so later entries are not
-                ' extracted and no error reaches the caller.
+                ' A failure reading the next header ends the extraction and reaches the caller.
                 Try
                     zipEntry = s.GetNextEntry
                 Catch e As Exception
-                    zipEntry = Nothing
+                    Throw
                 End Try
             End While
         Finally
