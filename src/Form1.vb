@@ -4,7 +4,7 @@ Imports ICSharpCode.SharpZipLib.Zip
 
 Public Class Form1
 
-    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Long)
+    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Integer)
 
 	Public Sub New()
 		MyBase.New()

@@ -2,7 +2,7 @@
 #include <stdint.h>
 #include <time.h>
 
-void Sleep(int64_t dwMilliseconds)
+void Sleep(uint32_t dwMilliseconds)
 {
     struct timespec delay = { dwMilliseconds / 1000, (dwMilliseconds % 1000) * 1000000L };
     nanosleep(&delay, NULL);
