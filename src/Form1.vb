@@ -45,7 +45,6 @@ Public Class Form1
     ''' Unpacks every entry into ExtractDir, creating it and any subfolders as needed.
     ''' </summary>
     Public Sub ExtractArchive(ByVal zipFilename As String, ByVal ExtractDir As String)
-        Dim loopThoughZipFile As Integer = 1
         'Create a ZipInputStream instance from a FileStream object.
         Dim s As New ZipInputStream(New FileStream(zipFilename, FileMode.Open, FileAccess.Read))
         Dim fs As FileStream
