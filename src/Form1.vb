@@ -71,10 +71,10 @@ Public Class Form1
                     data = New Byte(4096) {}
                     'Have to reset password with each new entry
                     s.Password = "<ARCHIVE_PASSWORD>"
-                    Dim temp As Integer = s.Read(data, 0, 4096)
-                    While temp > 0
-                        fs.Write(data, 0, temp)
-                        temp = s.Read(data, 0, 4096)
+                    Dim bytesRead As Integer = s.Read(data, 0, 4096)
+                    While bytesRead > 0
+                        fs.Write(data, 0, bytesRead)
+                        bytesRead = s.Read(data, 0, 4096)
                     End While
                     fs.Close()
                 End If
