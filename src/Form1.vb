@@ -121,13 +121,13 @@ Public Class Form1
             ' Errors build up in strErrors so that every problem is shown at once; the extension
             ' is only checked for a file that exists.
             If System.IO.File.Exists(tbDZPFile.Text.ToString) = False Then
-                strErrors = "You haven't selected a valid DZP file to decompress" + Chr(13) + Chr(10)
+                strErrors = "You haven't selected a valid DZP file to decompress" + vbCrLf
             Else
-                If System.IO.Path.GetExtension(tbDZPFile.Text.ToString).ToUpper <> ".DZP" Then strErrors = strErrors + "The file you have selected to decompress (" + tbDZPFile.Text.ToString + ") is not a DZP file" + Chr(13) + Chr(10)
+                If System.IO.Path.GetExtension(tbDZPFile.Text.ToString).ToUpper <> ".DZP" Then strErrors = strErrors + "The file you have selected to decompress (" + tbDZPFile.Text.ToString + ") is not a DZP file" + vbCrLf
             End If
 
             If System.IO.Directory.Exists(tbTargetFolder.Text.ToString) = False Then
-                strErrors = strErrors + "Target directory selected (" + tbTargetFolder.Text.ToString + ") does not exist" + Chr(13) + Chr(10)
+                strErrors = strErrors + "Target directory selected (" + tbTargetFolder.Text.ToString + ") does not exist" + vbCrLf
             End If
 
             If strErrors = "" Then
@@ -159,7 +159,7 @@ Public Class Form1
             tbDZPFile.Text = CStr(sArgs.GetValue(1))
             LblStatus.Text = "Passed parameters : " & tbDZPFile.Text
         End If
-        Label1.Text = "This utility allows you to unpack a downloaded DataSpace Consult On-Line package to a directory for uploading into DataSpace." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Once expanded, tools within DataSpace should be used to upload the documents directly into DataSpace."
+        Label1.Text = "This utility allows you to unpack a downloaded DataSpace Consult On-Line package to a directory for uploading into DataSpace." + vbCrLf + vbCrLf + "Once expanded, tools within DataSpace should be used to upload the documents directly into DataSpace."
         Label2.Text = "Choose the location of file to uncompress"
         Label3.Text = "Choose the location for files to be expanded to"
         LblVersion.Text = "Version " & _
