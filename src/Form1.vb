@@ -120,25 +120,25 @@ Public Class Form1
 
             ' Errors build up in strErrors so that every problem is shown at once; the extension
             ' is only checked for a file that exists.
-            If System.IO.File.Exists(tbDZPFile.Text.ToString) = False Then
+            If System.IO.File.Exists(tbDZPFile.Text) = False Then
                 strErrors = "You haven't selected a valid DZP file to decompress" + vbCrLf
             Else
-                If System.IO.Path.GetExtension(tbDZPFile.Text.ToString).ToUpper <> ".DZP" Then strErrors = strErrors + "The file you have selected to decompress (" + tbDZPFile.Text.ToString + ") is not a DZP file" + vbCrLf
+                If System.IO.Path.GetExtension(tbDZPFile.Text).ToUpper <> ".DZP" Then strErrors = strErrors + "The file you have selected to decompress (" + tbDZPFile.Text + ") is not a DZP file" + vbCrLf
             End If
 
-            If System.IO.Directory.Exists(tbTargetFolder.Text.ToString) = False Then
-                strErrors = strErrors + "Target directory selected (" + tbTargetFolder.Text.ToString + ") does not exist" + vbCrLf
+            If System.IO.Directory.Exists(tbTargetFolder.Text) = False Then
+                strErrors = strErrors + "Target directory selected (" + tbTargetFolder.Text + ") does not exist" + vbCrLf
             End If
 
             If strErrors = "" Then
-                Me.LblStatus.Text = "Decompressing file " + tbDZPFile.Text.ToString + " into folder " + tbTargetFolder.Text.ToString
+                Me.LblStatus.Text = "Decompressing file " + tbDZPFile.Text + " into folder " + tbTargetFolder.Text
                 ' Paint the status now, because the sleep and the extraction then block the UI
                 ' thread until they finish; DoEvents sends the painting on to the display.
                 Me.Refresh()
                 Application.DoEvents()
                 Sleep(2000)
                 ExtractArchive(tbDZPFile.Text, tbTargetFolder.Text)
-                Me.LblStatus.Text = "File " + tbDZPFile.Text.ToString + " decompressed into folder " + tbTargetFolder.Text.ToString
+                Me.LblStatus.Text = "File " + tbDZPFile.Text + " decompressed into folder " + tbTargetFolder.Text
             Else
                 Me.LblStatus.Text = "Error Occured : " + strErrors
                 MsgBox(strErrors, , "Error decompressing file")
@@ -156,7 +156,7 @@ Public Class Form1
         ' Index 0 is the program path, so a count of 2 means exactly one argument; any other count
         ' is ignored.
         If sArgs.GetLength(0) = 2 Then
-            tbDZPFile.Text = CStr(sArgs.GetValue(1))
+            tbDZPFile.Text = sArgs(1)
             LblStatus.Text = "Passed parameters : " & tbDZPFile.Text
         End If
         Label1.Text = "This utility allows you to unpack a downloaded DataSpace Consult On-Line package to a directory for uploading into DataSpace." + vbCrLf + vbCrLf + "Once expanded, tools within DataSpace should be used to upload the documents directly into DataSpace."
