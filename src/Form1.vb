@@ -78,12 +78,7 @@ Public Class Form1
                     End While
                     fs.Close()
                 End If
-                ' A failure reading the next header ends the extraction and reaches the caller.
-                Try
-                    zipEntry = s.GetNextEntry
-                Catch e As Exception
-                    Throw
-                End Try
+                zipEntry = s.GetNextEntry
             End While
         Finally
             If Not s Is Nothing Then
